@@ -1,0 +1,5 @@
+''' <summary>
+''' Layout and label text are set in the designer partial class.
+''' </summary>
+Public Class AboutForm
+End Class
