@@ -176,9 +176,10 @@ Public Class Form1
 
         Dim mydriver As Chooser = New Chooser
         mydriver.DeviceType = "Telescope"
-        ' TelescopeNameTB is data-bound to this setting, so the box shows the id returned by the
-        ' chooser.
+        ' TelescopeNameTB is data-bound to this setting; reading the binding back makes the box
+        ' show the id returned by the chooser.
         My.Settings.TelescopeAppSetting = mydriver.Choose(TelescopeNameTB.Text)
+        TelescopeNameTB.DataBindings("Text").ReadValue()
 
     End Sub
 
@@ -221,6 +222,7 @@ Public Class Form1
             End If
             RALabel.Text = "RA = " + MyTelescope.RightAscension.ToString("F4")
             DecLabel.Text = "Dec= " + MyTelescope.Declination.ToString("F4")
+            CurrentHA = GetLocalHA(MyTelescope.RightAscension, CurLST)
 
             'call the show position on the pointing form
             PointingForm.ShowPosition(MyTelescope.RightAscension, MyTelescope.Declination)
@@ -502,6 +504,7 @@ Public Class Form1
             'assign these to the appropriate variables
             MySiteInfo.Latitude = LatitudeDeg
             MySurface.Latitude = LatitudeDeg
+            LatDeg = LatitudeDeg
             'local variable for longitude is in degrees west + for east longitude
             MySurface.Longitude = MyAngleUtils.unwrap_angle_and_limit(LongitudeDeg)
             'LongHrs is local variable for longitude in hours east

@@ -410,7 +410,7 @@ Public Class PointingForm
         If Az < 0 Then Az = 0
         If Az > 360 Then Az = 360
         Az_rad = Math.PI * Az / 180
-        Dim sin_zd As Double = Math.Sin(lat_rad) * Math.Cos(zd_rad) + Math.Sin(lat_rad) * Math.Sin(zd_rad) * Math.Cos(Az_rad)
+        Dim sin_zd As Double = Math.Sin(lat_rad) * Math.Cos(zd_rad) + Math.Cos(lat_rad) * Math.Sin(zd_rad) * Math.Cos(Az_rad)
         Dim TopoDec_rad As Double = (Math.Asin(sin_zd))
         ' When |Dec| reaches about pi/2, cos(Dec) approaches zero in the divisions below, so HA is
         ' set to 0 and RA becomes LST.
@@ -424,7 +424,7 @@ Public Class PointingForm
             ElseIf sin_ha >= 0 And cos_ha < 0 Then
                 HourAngle_rad = Math.Acos(cos_ha)
             ElseIf sin_ha <= 0 And cos_ha <= 0 Then
-                HourAngle_rad = Math.PI + Math.Asin(sin_ha)
+                HourAngle_rad = Math.PI - Math.Asin(sin_ha)
             ElseIf sin_ha < 0 And cos_ha > 0 Then
                 HourAngle_rad = Math.Asin(sin_ha)
             End If
