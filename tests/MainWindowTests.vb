@@ -104,7 +104,7 @@ Public Class MainWindowTests
                    Assert.Equal(5.0, main.MySurface.Temperature)
                    Assert.Equal(990.0, main.MySurface.Pressure)
                    Assert.Equal("30.00000", main.MyLongTB.Text)
-                   ' The next tick's LST is the old one moved by the new longitude.
+                   ' The next tick's LST is that of the new longitude.
                    Assert.True(Ui.PumpUntil(Function() Math.Abs(Ui.LstError(main.CurLST, 2.0)) < 0.1))
                End Sub)
     End Sub
