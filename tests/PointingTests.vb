@@ -15,14 +15,6 @@ Public Class PointingTests
         Return Math.Acos(Math.Min(1, c)) / r
     End Function
 
-    Private Shared Sub SetModel(arcmin As String)
-        Dim p = Ui.Pointing()
-        For Each box In {p.IHTB, p.IDTB, p.MATB, p.METB, p.CHTB, p.NPTB, p.TFTB, p.FOTB, p.DAFTB}
-            box.Text = arcmin
-        Next
-        p.UpdateModelBtn.PerformClick()
-    End Sub
-
     ''' <summary>Types a J2000 catalogue place into the target boxes and presses CALC TARGET.</summary>
     Private Shared Sub CalcTarget(ra As Double, dec As Double)
         Dim p = Ui.Pointing()
@@ -40,7 +32,7 @@ Public Class PointingTests
         Ui.Run(Sub()
                    Dim main = Ui.Main()
                    Dim p = Ui.Pointing()
-                   SetModel("0")
+                   Ui.SetModel("0")
                    ' On the meridian, 20 degrees from the zenith.
                    Dim ra = main.CurLST, dec = main.LatDeg - 20
                    p.ShowPosition(ra, dec)
@@ -72,7 +64,7 @@ Public Class PointingTests
         Ui.Run(Sub()
                    Dim main = Ui.Main()
                    Dim p = Ui.Pointing()
-                   SetModel("0")
+                   Ui.SetModel("0")
                    p.METB.Text = "30"
                    p.UpdateModelBtn.PerformClick()
                    Dim modeled = Function(ha As Double)
@@ -83,7 +75,7 @@ Public Class PointingTests
                    ' ME moves Dec by ME cos(HA): the whole term on the meridian, none six hours off.
                    Assert.Equal(0.5, modeled(0), 2)
                    Assert.Equal(0.0, modeled(6), 2)
-                   SetModel("0")
+                   Ui.SetModel("0")
                End Sub)
     End Sub
 
@@ -102,7 +94,7 @@ Public Class PointingTests
                    For i = 0 To 8
                        Assert.Equal((i + 1) * 0.0002908879, radians(i), 12)
                    Next
-                   SetModel("0")
+                   Ui.SetModel("0")
                End Sub)
     End Sub
 
@@ -110,13 +102,13 @@ Public Class PointingTests
     Sub UpdateModelValuesRefusesBadInput()
         Ui.Run(Sub()
                    Ui.Main()
-                   SetModel("0")
+                   Ui.SetModel("0")
                    Dim p = Ui.Pointing()
                    p.CHTB.Text = "2"
                    p.IHTB.Text = "one"
                    Assert.Equal("format error on mount model entries", Ui.MsgBoxFrom(Sub() p.UpdateModelBtn.PerformClick()))
                    Assert.Equal(0.0, p.MyMountModel.IH)
-                   SetModel("0")
+                   Ui.SetModel("0")
                End Sub)
     End Sub
 
@@ -125,7 +117,7 @@ Public Class PointingTests
         Ui.Run(Sub()
                    Dim main = Ui.Main()
                    Dim p = Ui.Pointing()
-                   SetModel("0")
+                   Ui.SetModel("0")
                    p.METB.Text = "10"
                    p.UpdateModelBtn.PerformClick()
                    main.ASCOM_ra_sec_per_sec = 0
@@ -147,7 +139,7 @@ Public Class PointingTests
                        Assert.Equal(main.ASCOM_dec_arcsec_per_sec.ToString("F7"), p.DecASCOMrateTB.Text)
                    Finally
                        p.AutoCalcRatesCB.Checked = False
-                       SetModel("0")
+                       Ui.SetModel("0")
                    End Try
                End Sub)
     End Sub
@@ -211,7 +203,7 @@ Public Class PointingTests
                    Dim main = Ui.Connected()
                    Dim p = Ui.Pointing()
                    Try
-                       SetModel("0")
+                       Ui.SetModel("0")
                        Dim ra = (main.CurLST + 1) Mod 24, dec = main.LatDeg - 10
                        CalcTarget(ra, dec)
                        Dim scope = main.MyTelescope
@@ -232,7 +224,7 @@ Public Class PointingTests
                    Dim main = Ui.Connected()
                    Dim p = Ui.Pointing()
                    Try
-                       SetModel("0")
+                       Ui.SetModel("0")
                        Dim ra = main.CurLST, dec = main.LatDeg - 25
                        CalcTarget(ra, dec)
                        p.SlewToTargetBtn.PerformClick()

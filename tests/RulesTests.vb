@@ -114,10 +114,7 @@ Public Class RulesTests
         Ui.Run(Sub()
                    Ui.Main()
                    Dim p = Ui.Pointing()
-                   For Each box In {p.IHTB, p.IDTB, p.MATB, p.METB, p.CHTB, p.NPTB, p.TFTB, p.FOTB, p.DAFTB}
-                       box.Text = "5"
-                   Next
-                   p.UpdateModelBtn.PerformClick()
+                   Ui.SetModel("5")
                    Dim place As New MountPos With {.RA = 23.995, .Dec = 30}
                    Dim modeled = p.Unmodel2Model(place, 1.5)
                    Assert.InRange(Math.Abs(modeled.Dec - place.Dec), 0.05, 1)
@@ -126,10 +123,7 @@ Public Class RulesTests
                    Dim back = p.Model2Unmodel(modeled, 1.5)
                    Assert.Equal(place.RA, back.RA, 3)
                    Assert.Equal(place.Dec, back.Dec, 3)
-                   For Each box In {p.IHTB, p.IDTB, p.MATB, p.METB, p.CHTB, p.NPTB, p.TFTB, p.FOTB, p.DAFTB}
-                       box.Text = "0"
-                   Next
-                   p.UpdateModelBtn.PerformClick()
+                   Ui.SetModel("0")
                End Sub)
     End Sub
 

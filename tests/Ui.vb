@@ -54,6 +54,15 @@ Friend Module Ui
         Return Global.testAscom.My.MyProject.Forms.PointingForm
     End Function
 
+    ''' <summary>Types the same value, in arc minutes, into all nine model terms and applies them.</summary>
+    Sub SetModel(arcmin As String)
+        Dim p = Pointing()
+        For Each box In {p.IHTB, p.IDTB, p.MATB, p.METB, p.CHTB, p.NPTB, p.TFTB, p.FOTB, p.DAFTB}
+            box.Text = arcmin
+        Next
+        p.UpdateModelBtn.PerformClick()
+    End Sub
+
     ''' <summary>Picks the simulated mount and connects to it.</summary>
     Function Connected() As Global.testAscom.Form1
         Dim f = Main()
