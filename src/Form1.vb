@@ -258,9 +258,10 @@ Public Class Form1
                 'put the rates out
                 If PointingForm.Rates2MountCB.Checked Then
                     ' While the box is checked, rates are re-sent every third tick, so changes to
-                    ' these fields reach the mount within about 1.5 s.
-                    MyTelescope.RightAscensionRate = ASCOM_ra_sec_per_sec
-                    MyTelescope.DeclinationRate = ASCOM_dec_arcsec_per_sec
+                    ' these fields reach the mount within about 1.5 s. A rate the mount cannot set
+                    ' is not sent.
+                    If MyTelescope.CanSetRightAscensionRate Then MyTelescope.RightAscensionRate = ASCOM_ra_sec_per_sec
+                    If MyTelescope.CanSetDeclinationRate Then MyTelescope.DeclinationRate = ASCOM_dec_arcsec_per_sec
                 End If
 
             End If

@@ -14,6 +14,8 @@ Namespace ASCOM.DriverAccess
         Private slewDec As Double
         Private slewEnd As Date = Date.MinValue
         Private slewPending As Boolean
+        Private raRate As Double
+        Private decRate As Double
 
         Public Sub New(ByVal id As String)
             If id <> DriverId Then Throw New ArgumentException("No telescope driver is installed as " & id)
@@ -23,10 +25,30 @@ Namespace ASCOM.DriverAccess
         Public ReadOnly Property AtPark As Boolean
         Public Property TargetRightAscension As Double
         Public Property TargetDeclination As Double
+        ''' <summary>The simulated mount's capabilities; a rate it cannot set is refused, as a driver does.</summary>
+        Public Property CanSetRightAscensionRate As Boolean = True
+        Public Property CanSetDeclinationRate As Boolean = True
+
         Public Property RightAscensionRate As Double
+            Get
+                Return raRate
+            End Get
+            Set(ByVal value As Double)
+                If Not CanSetRightAscensionRate Then Throw New NotImplementedException("RightAscensionRate cannot be set")
+                raRate = value
+            End Set
+        End Property
+
         Public Property DeclinationRate As Double
-        Public ReadOnly Property CanSetRightAscensionRate As Boolean = True
-        Public ReadOnly Property CanSetDeclinationRate As Boolean = True
+            Get
+                Return decRate
+            End Get
+            Set(ByVal value As Double)
+                If Not CanSetDeclinationRate Then Throw New NotImplementedException("DeclinationRate cannot be set")
+                decRate = value
+            End Set
+        End Property
+
         Public ReadOnly Property CanSlewAsync As Boolean = True
         Public ReadOnly Property EquatorialSystem As EquatorialCoordinateType = EquatorialCoordinateType.equTopocentric
 

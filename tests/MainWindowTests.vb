@@ -31,6 +31,9 @@ Public Class MainWindowTests
         Ui.Run(Sub()
                    Dim main = Ui.Connected()
                    Try
+                       ' Labels from an earlier test are cleared, so the wait is for this mount's ticks.
+                       main.EpochLabel.Text = "Scope Epoch ="
+                       main.CanSlewAsyncLabel.Text = ""
                        Assert.True(Ui.PumpUntil(Function() main.CanSlewAsyncLabel.Text = "Can Slew Async = TRUE" AndAlso main.EpochLabel.Text <> "Scope Epoch ="))
                        Ui.Pump(600)
                        Dim scope = main.MyTelescope

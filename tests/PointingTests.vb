@@ -190,6 +190,12 @@ Public Class PointingTests
                        Assert.True(Ui.PumpUntil(Function() main.ScopeRARateLabel.Text = "RA Rate = 0.0100000"))
                        Assert.Equal(0.01, main.MyTelescope.RightAscensionRate, 12)
                        Assert.Equal(-0.05, main.MyTelescope.DeclinationRate, 12)
+                       ' A mount that cannot set its rates is not sent them.
+                       main.MyTelescope.CanSetRightAscensionRate = False
+                       main.MyTelescope.CanSetDeclinationRate = False
+                       Assert.True(Ui.PumpUntil(Function() main.ScopeRARateLabel.Text = "Scope cannot set RA Rate"))
+                       Ui.Pump(1600)
+                       Assert.Equal("Scope cannot set Dec Rate", main.ScopeDegRateLabel.Text)
                    Finally
                        p.Rates2MountCB.Checked = False
                        main.DisconnectBtn.PerformClick()
