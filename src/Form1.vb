@@ -298,6 +298,7 @@ Public Class Form1
     Private Sub ParkButn_Click(sender As Object, e As EventArgs) Handles ParkButn.Click
         'manual park scope, or should open dialog asking what to do
         'if parked, click to toggle unpark
+        If MyTelescope Is Nothing Then Exit Sub
         If MyTelescope.AtPark Then
             'Try to unpark
             MyTelescope.Unpark()
@@ -310,6 +311,7 @@ Public Class Form1
 
     Private Sub DisconnectBtn_Click(sender As Object, e As EventArgs) Handles DisconnectBtn.Click
         'disconnect the scope
+        If MyTelescope Is Nothing Then Exit Sub
         MyTelescope.Connected = False
         ' The flag is cleared only after the driver accepts the disconnect.
         local_connected = False

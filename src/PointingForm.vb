@@ -644,7 +644,8 @@ Public Class PointingForm
 
     Private Sub SlewToTargetBtn_Click(sender As Object, e As EventArgs) Handles SlewToTargetBtn.Click
         ' This slews to whatever target was last set on the telescope. The call returns before the
-        ' slew finishes.
+        ' slew finishes. Before any mount is connected there is nothing to slew.
+        If testAscom.Form1.MyTelescope Is Nothing Then Exit Sub
         testAscom.Form1.MyTelescope.SlewToTargetAsync()
     End Sub
 
@@ -764,6 +765,7 @@ Public Class PointingForm
 
         'Reset Target pane on mount
 
+        If testAscom.Form1.MyTelescope Is Nothing Then Exit Sub
         testAscom.Form1.MyTelescope.TargetDeclination = MyPositionnow_Mount_Ref.Dec
         testAscom.Form1.MyTelescope.TargetRightAscension = MyPositionnow_Mount_Ref.RA
 

@@ -77,6 +77,27 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Sub MountButtonsBeforeAnyConnectLeaveTheProgramRunning()
+        Ui.Run(Sub()
+                   Global.testAscom.My.MyProject.Forms.Form1 = Nothing
+                   Dim main = Ui.Main()
+                   Dim p = Ui.Pointing()
+                   main.ParkButn.PerformClick()
+                   main.DisconnectBtn.PerformClick()
+                   Assert.Equal("Park It", main.ParkButn.Text)
+                   ' CALC TARGET still shows the raw target; there is no mount to set it on or slew.
+                   For Each box In {p.TgtRAHrsTB, p.TgtRAMinTB, p.TgtRASecTB, p.TgtDecDegTB, p.TgtDecMinTB, p.TgtDecSecTB}
+                       box.Text = "10"
+                   Next
+                   p.TgtRAMountRawTB.Text = ""
+                   p.Copy2MountBtn.PerformClick()
+                   Assert.NotEqual("", p.TgtRAMountRawTB.Text)
+                   p.SlewToTargetBtn.PerformClick()
+                   Assert.Null(main.MyTelescope)
+               End Sub)
+    End Sub
+
+    <Fact>
     Sub DisconnectStopsThePolling()
         Ui.Run(Sub()
                    Dim main = Ui.Connected()
