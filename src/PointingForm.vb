@@ -712,8 +712,7 @@ Public Class PointingForm
         'GET THE TARGET COORDS
         Dim TgtRAHrs, TgtRAMin, TgtRASec, TgtDecDeg, TgtDecMin, TgtDecSec As Double
 
-        ' If a box fails to parse, the Catch is empty. Fields parsed before the bad one keep their
-        ' values and later ones stay 0, and the calculation still runs.
+        ' If a box fails to parse, the Debug box says so and nothing is calculated or set.
         Try
             TgtRAHrs = Convert.ToDouble(TgtRAHrsTB.Text)
             TgtRAMin = Convert.ToDouble(TgtRAMinTB.Text)
@@ -723,7 +722,8 @@ Public Class PointingForm
             TgtDecMin = Convert.ToDouble(TgtDecMinTB.Text)
             TgtDecSec = Convert.ToDouble(TgtDecSecTB.Text)
         Catch ex As Exception
-
+            DebugTB.Text = "error converting target"
+            Exit Sub
         End Try
 
         'make position in form of J2K catalog

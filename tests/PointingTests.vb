@@ -218,6 +218,13 @@ Public Class PointingTests
                        Assert.InRange(Math.Abs(scope.TargetDeclination - Sexa(p.TgtDecMountRawTB.Text)), 0, 1 / 3600)
                        ' Precession and refraction move the catalogue place by a few tenths of a degree.
                        Assert.InRange(Separation(ra, dec, scope.TargetRightAscension, scope.TargetDeclination), 0.1, 0.5)
+                       ' A box that is no number leaves the target as it was.
+                       Dim targetRA = scope.TargetRightAscension, targetDec = scope.TargetDeclination
+                       p.TgtRAHrsTB.Text = "x"
+                       p.Copy2MountBtn.PerformClick()
+                       Assert.Equal("error converting target", p.DebugTB.Text)
+                       Assert.Equal(targetRA, scope.TargetRightAscension)
+                       Assert.Equal(targetDec, scope.TargetDeclination)
                    Finally
                        main.DisconnectBtn.PerformClick()
                    End Try
