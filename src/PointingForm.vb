@@ -154,11 +154,11 @@ Public Class PointingForm
         'First, estimate the hour angle that will provide that same declination in 1/2 an hour
         Dim DeltaPosition As New MountPos
 
-        ' The probe point is 0.5 h further in RA at the same Dec. It is evaluated at an hour angle
-        ' 0.5 h later, so the modeled difference over 30 minutes gives the drift used for the
-        ' rates.
-        DeltaPosition.RA = CurrentModelRaw.RA + 0.5
-        If DeltaPosition.RA > 24 Then DeltaPosition.RA = DeltaPosition.RA - 24
+        ' The probe point is 0.5 h back in RA at the same Dec, so it stands now where the mount
+        ' will stand in half an hour. It is evaluated at an hour angle 0.5 h later, so the modeled
+        ' difference over 30 minutes gives the drift used for the rates.
+        DeltaPosition.RA = CurrentModelRaw.RA - 0.5
+        If DeltaPosition.RA < 0 Then DeltaPosition.RA = DeltaPosition.RA + 24
         DeltaPosition.Dec = CurrentModelRaw.Dec
         DeltaPosition.IsJnow = True
         DeltaPosition.IsRefracted = False
@@ -183,15 +183,15 @@ Public Class PointingForm
         ' only written when Auto Calculate Rates is checked.
         Dim DecRateDrift As Double = OneHalfHourLaterDeltaPos.Dec - MyDeRefractedModeledPosition.Dec  'in degrees, take ( 1 hour)/60arcmin/sec
         Dim RaRateDrift As Double
-        If OneHalfHourLaterDeltaPos.RA < MyDeRefractedModeledPosition.RA Then
-            ' When the probe position has wrapped past 0h, its RA is numerically below the current
-            ' one, so 24 is added back. For example, current 23.9 h and probe 0.45 h give 24 +
-            ' 0.45 - 23.9 - 0.5 = 0.05 h of drift.
-            RaRateDrift = 24 + OneHalfHourLaterDeltaPos.RA - MyDeRefractedModeledPosition.RA - 0.5
+        If OneHalfHourLaterDeltaPos.RA > MyDeRefractedModeledPosition.RA Then
+            ' When the probe position has wrapped back past 0h, its RA is numerically above the
+            ' current one, so 24 is taken off. For example, current 0.1 h and probe 23.65 h give
+            ' 23.65 - 0.1 + 0.5 - 24 = 0.05 h of drift.
+            RaRateDrift = OneHalfHourLaterDeltaPos.RA - MyDeRefractedModeledPosition.RA + 0.5 - 24
         Else
-            ' The probe was placed 0.5 h further in RA, so 0.5 is subtracted and only the
+            ' The probe was placed 0.5 h back in RA, so 0.5 is added and only the
             ' model-induced RA change over the half hour remains.
-            RaRateDrift = OneHalfHourLaterDeltaPos.RA - MyDeRefractedModeledPosition.RA - 0.5
+            RaRateDrift = OneHalfHourLaterDeltaPos.RA - MyDeRefractedModeledPosition.RA + 0.5
 
         End If
         If AutoCalcRatesCB.Checked Then

@@ -137,6 +137,12 @@ Public Class PointingTests
                        Assert.Equal(Double.Parse(p.DecGuideRateTB.Text) / 60, main.ASCOM_dec_arcsec_per_sec, 5)
                        Assert.Equal(main.ASCOM_ra_sec_per_sec.ToString("F7"), p.RASecondsPerSecondTB.Text)
                        Assert.Equal(main.ASCOM_dec_arcsec_per_sec.ToString("F7"), p.DecASCOMrateTB.Text)
+                       ' With no model terms only refraction drifts. A place a quarter hour east of the
+                       ' meridian is as far west half an hour on, where refraction lifts it as much.
+                       Ui.SetModel("0")
+                       Dim siteLst = main.CurLST - Ui.LstError(main.CurLST, main.LongHrs)
+                       p.ShowPosition((siteLst + 24.25) Mod 24, main.LatDeg - 60)
+                       Assert.Equal(0.0, Double.Parse(p.DecGuideRateTB.Text), 3)
                    Finally
                        p.AutoCalcRatesCB.Checked = False
                        Ui.SetModel("0")
