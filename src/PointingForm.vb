@@ -28,7 +28,7 @@ Public Class PointingForm
         CHTB.Text = i.ToString("F3")
         'NP Non-perpendicular, seems to be a nor-positive north parallel to DEC axis when
         '  tube is counterweight up, pier perpendicular to horizon
-        MyMountModel.ID = testAscom.Form1.MyDalnebexMount.NP
+        MyMountModel.ID = testAscom.Form1.MyDalnebexMount.ID
         i = MyMountModel.ID * 3437.746770784939
         IDTB.Text = i.ToString("F3")
         MyMountModel.IH = testAscom.Form1.MyDalnebexMount.IH

@@ -80,6 +80,25 @@ Public Class PointingTests
     End Sub
 
     <Fact>
+    Sub TheFormOpensWithTheMountsTermsInArcMinutes()
+        Ui.Run(Sub()
+                   Dim main = Ui.Main()
+                   main.MyDalnebexMount.ID = 0.001
+                   main.MyDalnebexMount.NP = 0.002
+                   Try
+                       Global.testAscom.My.MyProject.Forms.PointingForm = Nothing
+                       Ui.Pointing().Show()
+                       Assert.Equal("3.438", Ui.Pointing().IDTB.Text)
+                       Assert.Equal("6.875", Ui.Pointing().NPTB.Text)
+                   Finally
+                       main.MyDalnebexMount.ID = 0
+                       main.MyDalnebexMount.NP = 0
+                       Ui.SetModel("0")
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
     Sub UpdateModelValuesTakesTheNineTermsInArcMinutes()
         Ui.Run(Sub()
                    Ui.Main()
