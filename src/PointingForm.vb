@@ -391,7 +391,7 @@ Public Class PointingForm
 
 
         'now reset Ra and Dec for the disconnect'
-        DeRefractedPosition.RA = OldRa - Error_RA
+        DeRefractedPosition.RA = MyAstroUtils.ConditionRA(OldRa - Error_RA)
         DeRefractedPosition.Dec = OldDec - Error_Dec
         DeRefractedPosition.IsRefracted = False
         Return DeRefractedPosition

@@ -46,6 +46,9 @@ Public Class PointingTests
                    Assert.Equal(p.MountUnrefDecTB.Text, p.MountModeledDecTB.Text)
                    Dim shift = Separation(Sexa(p.J2KRATB.Text), Sexa(p.J2KDECTB.Text), Sexa(p.MountModeledRATB.Text), Sexa(p.MountModeledDecTB.Text))
                    Assert.InRange(shift, 0.1, 0.5)
+                   ' At the pole, where the mount starts, refraction carries RA past 0 h.
+                   p.ShowPosition(0, 90)
+                   Assert.InRange(Sexa(p.MountUnrefRATB.Text), 0, 24)
                End Sub)
     End Sub
 
