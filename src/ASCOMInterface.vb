@@ -139,129 +139,135 @@ Public Class DalnebexMountInfo
             ' Stops the reader from fetching external resources such as DTDs or entities named
             ' in the file.
             xmlTR.XmlResolver = Nothing
-            Do While (xmlTR.Read())
-                ' for each element that is found
-                ' insert code to create value and put into the appropriate control fields
-                If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
-                    If xmlTR.Name = "obslat" Then
-                        xmlTR.Read()
-                        ' Site values go only into text boxes here. ObsLat, ObsLong, ObsAlt
-                        ' and MountName on this object are not set by this method.
-                        Form1.MyLatitudeTB.Text = xmlTR.Value
-                        Dim xn = MyXmlDoc.CreateNode("element", "obslat", "")
-                        xn.InnerText = xmlTR.Value
+            Try
+                Do While (xmlTR.Read())
+                    ' for each element that is found
+                    ' insert code to create value and put into the appropriate control fields
+                    If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
+                        If xmlTR.Name = "obslat" Then
+                            xmlTR.Read()
+                            ' Site values go only into text boxes here. ObsLat, ObsLong, ObsAlt
+                            ' and MountName on this object are not set by this method.
+                            Form1.MyLatitudeTB.Text = xmlTR.Value
+                            Dim xn = MyXmlDoc.CreateNode("element", "obslat", "")
+                            xn.InnerText = xmlTR.Value
+                        End If
                     End If
-                End If
-                ' for each element that is found
-                ' insert code to create value and put into the appropriate control fields
-                If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
-                    If xmlTR.Name = "obslong" Then
-                        xmlTR.Read()
-                        Form1.MyLongTB.Text = xmlTR.Value
+                    ' for each element that is found
+                    ' insert code to create value and put into the appropriate control fields
+                    If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
+                        If xmlTR.Name = "obslong" Then
+                            xmlTR.Read()
+                            Form1.MyLongTB.Text = xmlTR.Value
+                        End If
                     End If
-                End If
-                ' for each element that is found
-                ' insert code to create value and put into the appropriate control fields
-                If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
-                    If xmlTR.Name = "mountname" Then
-                        xmlTR.Read()
-                        Form1.MountNameLabel.Text = xmlTR.Value
+                    ' for each element that is found
+                    ' insert code to create value and put into the appropriate control fields
+                    If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
+                        If xmlTR.Name = "mountname" Then
+                            xmlTR.Read()
+                            Form1.MountNameLabel.Text = xmlTR.Value
+                        End If
                     End If
-                End If
-                ' for each element that is found
-                ' insert code to create value and put into the appropriate control fields
-                If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
-                    If xmlTR.Name = "obsalt" Then
-                        xmlTR.Read()
-                        Form1.MyElevationTB.Text = xmlTR.Value
+                    ' for each element that is found
+                    ' insert code to create value and put into the appropriate control fields
+                    If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
+                        If xmlTR.Name = "obsalt" Then
+                            xmlTR.Read()
+                            Form1.MyElevationTB.Text = xmlTR.Value
+                        End If
                     End If
-                End If
-                ' for each element that is found
-                ' insert code to create value and put into the appropriate control fields
-                If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
-                    If xmlTR.Name = "ihpoint" Then
-                        xmlTR.Read()
-                        PointingForm.IHTB.Text = xmlTR.Value
-                        Form1.MyDalnebexMount.IH = Convert.ToDouble(xmlTR.Value)
+                    ' for each element that is found
+                    ' insert code to create value and put into the appropriate control fields
+                    If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
+                        If xmlTR.Name = "ihpoint" Then
+                            xmlTR.Read()
+                            PointingForm.IHTB.Text = xmlTR.Value
+                            Form1.MyDalnebexMount.IH = Convert.ToDouble(xmlTR.Value)
+                        End If
                     End If
-                End If
-                ' for each element that is found
-                ' insert code to create value and put into the appropriate control fields
-                If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
-                    If xmlTR.Name = "idpoint" Then
-                        xmlTR.Read()
-                        PointingForm.IDTB.Text = xmlTR.Value
-                        Form1.MyDalnebexMount.ID = Convert.ToDouble(xmlTR.Value)
+                    ' for each element that is found
+                    ' insert code to create value and put into the appropriate control fields
+                    If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
+                        If xmlTR.Name = "idpoint" Then
+                            xmlTR.Read()
+                            PointingForm.IDTB.Text = xmlTR.Value
+                            Form1.MyDalnebexMount.ID = Convert.ToDouble(xmlTR.Value)
+                        End If
                     End If
-                End If
-                ' for each element that is found
-                ' insert code to create value and put into the appropriate control fields
-                If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
-                    If xmlTR.Name = "nppoint" Then
-                        xmlTR.Read()
-                        PointingForm.NPTB.Text = xmlTR.Value
-                        Form1.MyDalnebexMount.NP = Convert.ToDouble(xmlTR.Value)
+                    ' for each element that is found
+                    ' insert code to create value and put into the appropriate control fields
+                    If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
+                        If xmlTR.Name = "nppoint" Then
+                            xmlTR.Read()
+                            PointingForm.NPTB.Text = xmlTR.Value
+                            Form1.MyDalnebexMount.NP = Convert.ToDouble(xmlTR.Value)
+                        End If
                     End If
-                End If
-                ' for each element that is found
-                ' insert code to create value and put into the appropriate control fields
-                If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
-                    If xmlTR.Name = "chpoint" Then
-                        xmlTR.Read()
-                        PointingForm.CHTB.Text = xmlTR.Value
-                        Form1.MyDalnebexMount.CH = Convert.ToDouble(xmlTR.Value)
+                    ' for each element that is found
+                    ' insert code to create value and put into the appropriate control fields
+                    If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
+                        If xmlTR.Name = "chpoint" Then
+                            xmlTR.Read()
+                            PointingForm.CHTB.Text = xmlTR.Value
+                            Form1.MyDalnebexMount.CH = Convert.ToDouble(xmlTR.Value)
+                        End If
                     End If
-                End If
-                ' for each element that is found
-                ' insert code to create value and put into the appropriate control fields
-                If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
-                    If xmlTR.Name = "mepoint" Then
-                        xmlTR.Read()
-                        PointingForm.METB.Text = xmlTR.Value
-                        Form1.MyDalnebexMount.M_E = Convert.ToDouble(xmlTR.Value)
+                    ' for each element that is found
+                    ' insert code to create value and put into the appropriate control fields
+                    If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
+                        If xmlTR.Name = "mepoint" Then
+                            xmlTR.Read()
+                            PointingForm.METB.Text = xmlTR.Value
+                            Form1.MyDalnebexMount.M_E = Convert.ToDouble(xmlTR.Value)
+                        End If
                     End If
-                End If
-                ' for each element that is found
-                ' insert code to create value and put into the appropriate control fields
-                If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
-                    If xmlTR.Name = "mapoint" Then
-                        xmlTR.Read()
-                        PointingForm.MATB.Text = xmlTR.Value
-                        Form1.MyDalnebexMount.MA = Convert.ToDouble(xmlTR.Value)
+                    ' for each element that is found
+                    ' insert code to create value and put into the appropriate control fields
+                    If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
+                        If xmlTR.Name = "mapoint" Then
+                            xmlTR.Read()
+                            PointingForm.MATB.Text = xmlTR.Value
+                            Form1.MyDalnebexMount.MA = Convert.ToDouble(xmlTR.Value)
+                        End If
                     End If
-                End If
-                ' for each element that is found
-                ' insert code to create value and put into the appropriate control fields
-                If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
-                    If xmlTR.Name = "tfpoint" Then
-                        xmlTR.Read()
-                        PointingForm.TFTB.Text = xmlTR.Value
-                        Form1.MyDalnebexMount.TF = Convert.ToDouble(xmlTR.Value)
+                    ' for each element that is found
+                    ' insert code to create value and put into the appropriate control fields
+                    If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
+                        If xmlTR.Name = "tfpoint" Then
+                            xmlTR.Read()
+                            PointingForm.TFTB.Text = xmlTR.Value
+                            Form1.MyDalnebexMount.TF = Convert.ToDouble(xmlTR.Value)
+                        End If
                     End If
-                End If
-                ' for each element that is found
-                ' insert code to create value and put into the appropriate control fields
-                If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
-                    If xmlTR.Name = "fopoint" Then
-                        xmlTR.Read()
-                        PointingForm.FOTB.Text = xmlTR.Value
-                        Form1.MyDalnebexMount.FO = Convert.ToDouble(xmlTR.Value)
+                    ' for each element that is found
+                    ' insert code to create value and put into the appropriate control fields
+                    If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
+                        If xmlTR.Name = "fopoint" Then
+                            xmlTR.Read()
+                            PointingForm.FOTB.Text = xmlTR.Value
+                            Form1.MyDalnebexMount.FO = Convert.ToDouble(xmlTR.Value)
+                        End If
                     End If
-                End If
-                ' for each element that is found
-                ' insert code to create value and put into the appropriate control fields
-                If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
-                    If xmlTR.Name = "dafpoint" Then
-                        xmlTR.Read()
-                        PointingForm.DAFTB.Text = xmlTR.Value
-                        Form1.MyDalnebexMount.DAF = Convert.ToDouble(xmlTR.Value)
+                    ' for each element that is found
+                    ' insert code to create value and put into the appropriate control fields
+                    If xmlTR.NodeType = System.Xml.XmlNodeType.Element Then
+                        If xmlTR.Name = "dafpoint" Then
+                            xmlTR.Read()
+                            PointingForm.DAFTB.Text = xmlTR.Value
+                            Form1.MyDalnebexMount.DAF = Convert.ToDouble(xmlTR.Value)
+                        End If
                     End If
-                End If
-            Loop
-            ' Reached only when every read and conversion succeeded. An exception leaves this
-            ' flag and the reader as they were.
-            Form1.ConfigFileRead = True
-            xmlTR.Close()
+                Loop
+                ' Reached only when every read and conversion succeeded. An exception leaves this
+                ' flag as it was and applies neither the site nor the model.
+                Form1.ConfigFileRead = True
+            Catch ex As Exception
+                MsgBox("could not read file")
+                Return
+            Finally
+                xmlTR.Close()
+            End Try
             ' Now perform the specific logic to put entries into the right places
             Form1.UpdateLocation()
             PointingForm.UpdateModel()
