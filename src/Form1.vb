@@ -109,9 +109,9 @@ Public Class Form1
 
         'Set the longitude
         If (LongHrs * 15.0) > 180.0 Then
-            ' Example: the default 15.946307 h is 239.19 degrees, which is stored here as 360 -
-            ' 239.19 = 120.81.
-            MySiteInfo.Longitude = 360 - LongHrs * 15.0
+            ' Example: the default 15.946307 h is 239.19 degrees east, which is stored here as
+            ' 239.19 - 360 = -120.81, as in MySurface.
+            MySiteInfo.Longitude = LongHrs * 15.0 - 360
         Else
             MySiteInfo.Longitude = LongHrs * 15.0
         End If
@@ -406,8 +406,8 @@ Public Class Form1
         Dim MY_LST_Hr As Integer = Int(LST_hr)
         ' Example: LST_hr = 10.5125 shows as 10:30:45. Hours and minutes are floored with Int.
         Dim MY_LST_MIN As Integer = Int((LST_hr - MY_LST_Hr) * 60)
-        ' Assigning a Double to an Integer rounds to the nearest value rather than truncating.
-        Dim MY_LST_Sec As Integer = (((LST_hr - MY_LST_Hr) * 60) - MY_LST_Min) * 60
+        ' Seconds are floored too, so they run from 0 to 59.
+        Dim MY_LST_Sec As Integer = Int((((LST_hr - MY_LST_Hr) * 60) - MY_LST_Min) * 60)
 
         LST_Label.Text = "LST: " + Convert.ToString(MY_LST_Hr) + ":" + Convert.ToString(MY_LST_MIN) + ":" + Convert.ToString(MY_LST_Sec)
         CurLST = LST_hr
@@ -510,6 +510,7 @@ Public Class Form1
             LatDeg = LatitudeDeg
             'local variable for longitude is in degrees west + for east longitude
             MySurface.Longitude = MyAngleUtils.unwrap_angle_and_limit(LongitudeDeg)
+            MySiteInfo.Longitude = MySurface.Longitude
             'LongHrs is local variable for longitude in hours east
             If MySurface.Longitude < 0 Then
                 'longitude is defined negative for east in ascom stuff
