@@ -155,8 +155,9 @@ Public Class PointingTests
                        p.ShowPosition(main.CurLST + 2, 30)
                        Assert.NotEqual(0.0, main.ASCOM_ra_sec_per_sec)
                        Assert.NotEqual(0.0, main.ASCOM_dec_arcsec_per_sec)
-                       Assert.Equal(Double.Parse(p.RAGuideRateTB.Text) / 60, main.ASCOM_ra_sec_per_sec, 5)
-                       Assert.Equal(Double.Parse(p.DecGuideRateTB.Text) / 60, main.ASCOM_dec_arcsec_per_sec, 5)
+                       ' The boxes show four decimals, so they agree to within 0.00005 / 60.
+                       Assert.Equal(Double.Parse(p.RAGuideRateTB.Text) / 60, main.ASCOM_ra_sec_per_sec, 0.000001)
+                       Assert.Equal(Double.Parse(p.DecGuideRateTB.Text) / 60, main.ASCOM_dec_arcsec_per_sec, 0.000001)
                        Assert.Equal(main.ASCOM_ra_sec_per_sec.ToString("F7"), p.RASecondsPerSecondTB.Text)
                        Assert.Equal(main.ASCOM_dec_arcsec_per_sec.ToString("F7"), p.DecASCOMrateTB.Text)
                        ' With no model terms only refraction drifts. A place a quarter hour east of the
