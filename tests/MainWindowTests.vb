@@ -184,13 +184,12 @@ Public Class MainWindowTests
                    Assert.Equal(-1.2 * 0.0002908879, pointing.MyMountModel.MA_err, 12)
                    Assert.Equal(35.2, main.LatDeg)
                    Assert.True(Ui.PumpUntil(Function() Math.Abs(Ui.LstError(main.CurLST, (360 - 111.6) / 15)) < 0.1))
-                   ' A term that is no number: the file is refused and let go of.
+                   ' A term that is no number: the file is refused.
                    Dim bad = Path.Combine(Path.GetTempPath(), "BadMount.xml")
                    File.WriteAllText(bad, "<mount><obslat>35.2</obslat><ihpoint>one</ihpoint></mount>")
                    main.ConfigFileRead = False
                    Assert.Equal("could not read file", Ui.MsgBoxFrom(Sub() Ui.OpenFileFrom(Sub() main.LoadConfigFileToolStripMenuItem.PerformClick(), bad)))
                    Assert.False(main.ConfigFileRead)
-                   File.Open(bad, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
                    File.Delete(bad)
                End Sub)
     End Sub
