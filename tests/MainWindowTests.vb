@@ -86,11 +86,8 @@ Public Class MainWindowTests
                    main.DisconnectBtn.PerformClick()
                    Assert.Equal("Park It", main.ParkButn.Text)
                    ' CALC TARGET still shows the raw target; there is no mount to set it on or slew.
-                   For Each box In {p.TgtRAHrsTB, p.TgtRAMinTB, p.TgtRASecTB, p.TgtDecDegTB, p.TgtDecMinTB, p.TgtDecSecTB}
-                       box.Text = "10"
-                   Next
                    p.TgtRAMountRawTB.Text = ""
-                   p.Copy2MountBtn.PerformClick()
+                   Ui.CalcTarget(10, 10)
                    Assert.NotEqual("", p.TgtRAMountRawTB.Text)
                    p.SlewToTargetBtn.PerformClick()
                    Assert.Null(main.MyTelescope)

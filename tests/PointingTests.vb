@@ -15,18 +15,6 @@ Public Class PointingTests
         Return Math.Acos(Math.Min(1, c)) / r
     End Function
 
-    ''' <summary>Types a J2000 catalogue place into the target boxes and presses CALC TARGET.</summary>
-    Private Shared Sub CalcTarget(ra As Double, dec As Double)
-        Dim p = Ui.Pointing()
-        p.TgtRAHrsTB.Text = Int(ra).ToString()
-        p.TgtRAMinTB.Text = Int((ra - Int(ra)) * 60).ToString()
-        p.TgtRASecTB.Text = ((ra * 60 - Int(ra * 60)) * 60).ToString("F3")
-        p.TgtDecDegTB.Text = Int(dec).ToString()
-        p.TgtDecMinTB.Text = Int((dec - Int(dec)) * 60).ToString()
-        p.TgtDecSecTB.Text = ((dec * 60 - Int(dec * 60)) * 60).ToString("F3")
-        p.Copy2MountBtn.PerformClick()
-    End Sub
-
     <Fact>
     Sub ThePositionPanelsShowRawRefractionFreeModeledAndJ2000Places()
         Ui.Run(Sub()
@@ -240,7 +228,7 @@ Public Class PointingTests
                    Try
                        Ui.SetModel("0")
                        Dim ra = (main.CurLST + 1) Mod 24, dec = main.LatDeg - 10
-                       CalcTarget(ra, dec)
+                       Ui.CalcTarget(ra, dec)
                        Dim scope = main.MyTelescope
                        ' The boxes show whole seconds.
                        Assert.InRange(scope.TargetRightAscension - Sexa(p.TgtRAMountRawTB.Text), 0, 1 / 3600)
@@ -268,7 +256,7 @@ Public Class PointingTests
                    Try
                        Ui.SetModel("0")
                        Dim ra = main.CurLST, dec = main.LatDeg - 25
-                       CalcTarget(ra, dec)
+                       Ui.CalcTarget(ra, dec)
                        p.SlewToTargetBtn.PerformClick()
                        Assert.True(Ui.PumpUntil(Function() p.SlewToTargetBtn.BackColor = Drawing.Color.Yellow))
                        Assert.True(Ui.PumpUntil(Function() p.SlewToTargetBtn.BackColor = Drawing.Color.LightGray, 8000))

@@ -63,6 +63,18 @@ Friend Module Ui
         p.UpdateModelBtn.PerformClick()
     End Sub
 
+    ''' <summary>Types a J2000 catalogue place into the target boxes and presses CALC TARGET.</summary>
+    Sub CalcTarget(ra As Double, dec As Double)
+        Dim p = Pointing()
+        p.TgtRAHrsTB.Text = Int(ra).ToString()
+        p.TgtRAMinTB.Text = Int((ra - Int(ra)) * 60).ToString()
+        p.TgtRASecTB.Text = ((ra * 60 - Int(ra * 60)) * 60).ToString("F3")
+        p.TgtDecDegTB.Text = Int(dec).ToString()
+        p.TgtDecMinTB.Text = Int((dec - Int(dec)) * 60).ToString()
+        p.TgtDecSecTB.Text = ((dec * 60 - Int(dec * 60)) * 60).ToString("F3")
+        p.Copy2MountBtn.PerformClick()
+    End Sub
+
     ''' <summary>Picks the simulated mount and connects to it.</summary>
     Function Connected() As Global.testAscom.Form1
         Dim f = Main()
