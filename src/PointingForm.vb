@@ -130,7 +130,7 @@ Public Class PointingForm
 
 
         'convert what we see on the mount coordinates to J2000
-        My_J2KPosition = Jnow2JK(MyDeRefractedModeledPosition)
+        My_J2KPosition = Jnow2J2K(MyDeRefractedModeledPosition)
         Dim ModRA As Double = My_J2KPosition.RA
         Dim ModDec As Double = My_J2KPosition.Dec
 
@@ -226,7 +226,7 @@ Public Class PointingForm
         Return RetDriveRateTicsPerSec10
 
     End Function
-    Public Function Jnow2JK(position_now As MountPos) As MountPos
+    Public Function Jnow2J2K(position_now As MountPos) As MountPos
         'This function converts Jnow topocentric coordinates to the J2000 epoch (used when compiling star catalogs, which change very slowly),
         'this requires some rotations and tilts to take into account precession, proper motion,
         'known to happen over a year by a 1950 based system, but relevant since these motions are continuos

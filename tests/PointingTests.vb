@@ -277,7 +277,7 @@ Public Class PointingTests
                    Dim catalogue As New Global.testAscom.MountPos With {.RA = 5.919, .Dec = 7.407}
                    Dim jnow = p.J2K2Jnow(catalogue)
                    Assert.InRange(Separation(catalogue.RA, catalogue.Dec, jnow.RA, jnow.Dec), 0.1, 0.5)
-                   Dim back = p.Jnow2JK(jnow)
+                   Dim back = p.Jnow2J2K(jnow)
                    Assert.Equal(catalogue.RA, back.RA, 6)
                    Assert.Equal(catalogue.Dec, back.Dec, 6)
                End Sub)
