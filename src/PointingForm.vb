@@ -522,7 +522,7 @@ Public Class PointingForm
         If dec > 0 Then
             Return Int(dec)
         Else
-            Return Convert.ToInt64(Math.Ceiling(dec))
+            Return Math.Ceiling(dec)
 
         End If
     End Function
@@ -532,10 +532,10 @@ Public Class PointingForm
             hh = Int(dec)
             mm = Int(60 * (dec - hh))
         Else
-            hh = Convert.ToInt64(Math.Ceiling(dec))
+            hh = Math.Ceiling(dec)
             ' For negative Dec, hh - dec is the positive fraction, so -12.5 gives hh = -12 and 30
             ' minutes.
-            mm = Convert.ToInt64(Math.Floor(60 * (hh - dec)))
+            mm = Math.Floor(60 * (hh - dec))
         End If
         Return mm
     End Function
@@ -548,8 +548,8 @@ Public Class PointingForm
             ' Assigning to a Long rounds the seconds rather than truncating them.
             ss = 60 * (60 * (dec - hh) - mm)
         Else
-            hh = Convert.ToInt64(Math.Ceiling(dec))
-            mm = Convert.ToInt64(Math.Floor(60 * (hh - dec)))
+            hh = Math.Ceiling(dec)
+            mm = Math.Floor(60 * (hh - dec))
             ' For negative Dec, the seconds come from the magnitude after whole degrees and
             ' minutes are removed. For example, -12.51 gives 12.51 - 12.5 = 0.01 deg, or 36 s.
             Dim ff As Double = ((Math.Abs(dec) - (Math.Abs(hh) + (mm / 60))) * 3600)
