@@ -359,7 +359,7 @@ Public Class Form1
         ' F6 resolves 0.000001 day, about 0.086 s.
         JDate_label.Text = "JDate: " + TimeJulian.ToString("F6")
 
-        'Step 3: determine UT equivalent time in hh:mm:ss format
+        'determine UT equivalent time in hh:mm:ss format
         UT_Label.Text = "UT: " + Convert.ToString(NowTime.Hour) + ":" + Convert.ToString(NowTime.Minute) + ":" + Convert.ToString(NowTime.Second)
 
         'Sideral time needs UT in deimal hours
