@@ -24,33 +24,33 @@ Public Class PointingForm
         MyMountModel.CH = testAscom.Form1.MyDalnebexMount.CH
         ' Model terms are held in radians and shown in arc minutes, *3437.7468 per radian. For
         ' example, 0.001 rad is shown as 3.438.
-        Dim i As Double = MyMountModel.CH * 3437.746770784939
+        Dim i As Double = MyMountModel.CH * (180 / Math.PI * 60)
         CHTB.Text = i.ToString("F3")
         'NP Non-perpendicular, seems to be a nor-positive north parallel to DEC axis when
         '  tube is counterweight up, pier perpendicular to horizon
         MyMountModel.ID = testAscom.Form1.MyDalnebexMount.ID
-        i = MyMountModel.ID * 3437.746770784939
+        i = MyMountModel.ID * (180 / Math.PI * 60)
         IDTB.Text = i.ToString("F3")
         MyMountModel.IH = testAscom.Form1.MyDalnebexMount.IH
-        i = MyMountModel.IH * 3437.746770784939
+        i = MyMountModel.IH * (180 / Math.PI * 60)
         IHTB.Text = i.ToString("F3")
         MyMountModel.MA_err = testAscom.Form1.MyDalnebexMount.MA
-        i = MyMountModel.MA_err * 3437.746770784939
+        i = MyMountModel.MA_err * (180 / Math.PI * 60)
         MATB.Text = i.ToString("F3")
         MyMountModel.ME_err = testAscom.Form1.MyDalnebexMount.M_E
-        i = MyMountModel.ME_err * 3437.746770784939
+        i = MyMountModel.ME_err * (180 / Math.PI * 60)
         METB.Text = i.ToString("F3")
         MyMountModel.NP = testAscom.Form1.MyDalnebexMount.NP
-        i = MyMountModel.NP * 3437.746770784939
+        i = MyMountModel.NP * (180 / Math.PI * 60)
         NPTB.Text = i.ToString("F3")
         MyMountModel.FO = testAscom.Form1.MyDalnebexMount.FO
-        i = MyMountModel.FO * 3437.746770784939
+        i = MyMountModel.FO * (180 / Math.PI * 60)
         FOTB.Text = i.ToString("F3")
         MyMountModel.TF = testAscom.Form1.MyDalnebexMount.TF
-        i = MyMountModel.TF * 3437.746770784939
+        i = MyMountModel.TF * (180 / Math.PI * 60)
         TFTB.Text = i.ToString("F3")
         MyMountModel.DAF = testAscom.Form1.MyDalnebexMount.DAF
-        i = MyMountModel.DAF * 3437.746770784939
+        i = MyMountModel.DAF * (180 / Math.PI * 60)
         DAFTB.Text = i.ToString("F3")
 
     End Sub
@@ -583,7 +583,7 @@ Public Class PointingForm
                 tube_flex_error = -MyMountModel.DAF * (Math.Cos(obs_lat_radians) * Math.Cos(ha_radians) + Math.Sin(obs_lat_radians) * Math.Tan(Dec_radians))
                 'Hour angle total error, radians to hours
                 Dim ha_err_hours As Double = (Collimation_error + Az_Elev_error + Collimator_flex_error + tube_flex_error + MyMountModel.IH) _
-                 * 3.819718634205488
+                 * (12 / Math.PI)
                 Return ha_err_hours
             Else
                 ' TO AVOID MATH OVER FLOW DUE TO THE LARGE CONVERGENCE AT THE POLE
@@ -634,10 +634,10 @@ Public Class PointingForm
         ha_radians = (hour_angle / 12) * Math.PI
         ' The model terms are radians, and *180/pi makes the Dec error degrees, matching the Dec
         ' values it is added to.
-        dec_error = (MyMountModel.MA_err * Math.Sin(ha_radians) + MyMountModel.ME_err * Math.Cos(ha_radians) + MyMountModel.FO * Math.Cos(ha_radians) + MyMountModel.ID) * 57.29577951308232
+        dec_error = (MyMountModel.MA_err * Math.Sin(ha_radians) + MyMountModel.ME_err * Math.Cos(ha_radians) + MyMountModel.FO * Math.Cos(ha_radians) + MyMountModel.ID) * (180 / Math.PI)
         ' The TF tube flex term is added to the other Dec errors, so the returned value is the
         ' total Dec error in degrees.
-        tube_flex_error = dec_error + MyMountModel.TF * (Math.Cos(obs_lat_radians) * Math.Cos(ha_radians) * Math.Sin(Dec_radians) - Math.Sin(obs_lat_radians) * Math.Cos(Dec_radians)) * 57.29577951308232
+        tube_flex_error = dec_error + MyMountModel.TF * (Math.Cos(obs_lat_radians) * Math.Cos(ha_radians) * Math.Sin(Dec_radians) - Math.Sin(obs_lat_radians) * Math.Cos(Dec_radians)) * (180 / Math.PI)
 
         Return tube_flex_error
     End Function
